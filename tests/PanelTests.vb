@@ -76,7 +76,7 @@ Public Class PanelTests
         form.Button_runJob.PerformClick()
         WaitFor(Function() form.TextBox_workPosX.Text = "X    2.000")
         form.Button_pause.PerformClick()
-        WaitFor(Function() form.TextBox_machineState.Text = "paused")
+        Assert.True(WaitFor(Function() form.TextBox_machineState.Text = "paused"))
         Dim line As Integer = form.ListBox_program.SelectedIndex
         Dim x As String = form.TextBox_workPosX.Text
         Poll(600)
@@ -91,13 +91,14 @@ Public Class PanelTests
     <Fact>
     Public Sub ResetStopsJobAndSwitchesSpindleOn()
         form = Start()
-        LoadJob(form, "X1", "X2", "X3", "X4", "X5")
+        LoadJob(form, "X1 M3", "X2", "X3", "X4", "X5")
         form.Button_runJob.PerformClick()
         WaitFor(Function() form.TextBox_workPosX.Text = "X    2.000")
         form.Button_reset.PerformClick()
         Poll(600)
         Assert.Equal("ready", form.TextBox_machineState.Text)
         Assert.Equal("X    2.000", form.TextBox_workPosX.Text)
+        Assert.Equal("M5 M9", form.TextBox_mCodes.Text)
         Assert.Equal(1, Api(form).GetIOStatus(eCncIOID.CNC_IO_SPINDLE_ON).value)
     End Sub
 

@@ -81,13 +81,15 @@ Public Class CncApi
     End Sub
 
     ''' <summary>
-    ''' This stops the job, the MDI line and all jogging axes, and leaves the state ready.
+    ''' This stops the job, the MDI line, all jogging axes and the spindle and coolant, and leaves
+    ''' the state ready, absolute and in rapid motion.
     ''' </summary>
     Public Function Reset() As eCncRC
         If Not connected Then Return eCncRC.CNCRC_ERROR
         For axis As Integer = 0 To 2
             StopJog(axis)
         Next
+        modal = {"G0", "G90", "M5", "M9", modal(4), modal(5), modal(6)}
         state = eCncState.CNCST_READY
         Return eCncRC.CNCRC_OK
     End Function

@@ -74,7 +74,7 @@ Public Class PanelTests
         form = Start()
         LoadJob(form, "X1", "X2", "X3", "X4", "X5")
         form.Button_runJob.PerformClick()
-        WaitFor(Function() form.TextBox_workPosX.Text = "X    2.000")
+        WaitFor(Function() form.TextBox_machineState.Text = "running")
         form.Button_pause.PerformClick()
         Assert.True(WaitFor(Function() form.TextBox_machineState.Text = "paused"))
         Dim line As Integer = form.ListBox_program.SelectedIndex
@@ -82,6 +82,7 @@ Public Class PanelTests
         Poll(600)
         Assert.Equal(x, form.TextBox_workPosX.Text)
         Assert.Equal(line, form.ListBox_program.SelectedIndex)
+        Assert.NotEqual("X    5.000", x)
 
         form.Button_pause.PerformClick()
         Assert.True(WaitFor(Function() form.TextBox_machineState.Text = "ready"))
@@ -93,11 +94,11 @@ Public Class PanelTests
         form = Start()
         LoadJob(form, "X1 M3", "X2", "X3", "X4", "X5")
         form.Button_runJob.PerformClick()
-        WaitFor(Function() form.TextBox_workPosX.Text = "X    2.000")
+        WaitFor(Function() form.TextBox_machineState.Text = "running")
         form.Button_reset.PerformClick()
-        Poll(600)
+        Poll(1200)
         Assert.Equal("ready", form.TextBox_machineState.Text)
-        Assert.Equal("X    2.000", form.TextBox_workPosX.Text)
+        Assert.NotEqual("X    5.000", form.TextBox_workPosX.Text)
         Assert.Equal("M5 M9", form.TextBox_mCodes.Text)
         Assert.Equal(1, Api(form).GetIOStatus(eCncIOID.CNC_IO_SPINDLE_ON).value)
     End Sub

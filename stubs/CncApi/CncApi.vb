@@ -214,8 +214,8 @@ Public Class CncApi
         Return True
     End Function
 
+    ' No Advance here: RunLine reads variables while Advance runs a line
     Public Function GetVariable(ByVal number As Integer) As Double
-        Advance()
         Dim value As Double = 0
         variables.TryGetValue(number, value)
         Return value

@@ -74,6 +74,12 @@ Module Panel
                       End Sub)
     End Function
 
+    ' This presses Run and waits until the panel shows the job running
+    Sub Run(ByVal form As Form1)
+        form.Button_runJob.PerformClick()
+        WaitFor(Function() form.TextBox_machineState.Text = "running")
+    End Sub
+
     ' This presses (down) or releases a button with the mouse
     Sub Press(ByVal button As Button, ByVal down As Boolean)
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)

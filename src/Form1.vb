@@ -95,7 +95,7 @@ Public Class Form1
 
             While bError = False
                 cncapi.FindNextJobLine(ln, bError)
-                ListBox_program.Items.Add(ln)
+                If bError = False Then ListBox_program.Items.Add(ln)
             End While
 
         End If
@@ -193,7 +193,7 @@ Public Class Form1
         ' Setting SelectedIndex beyond Items.Count - 1 throws ArgumentOutOfRangeException, so only
         ' line numbers that fall inside the listed program are selected. With no job loaded the
         ' list is empty and nothing is selected.
-        If actLine < cntProgLines Then                        ' Very important!!!
+        If actLine <= cntProgLines Then                       ' Very important!!!
             ListBox_program.SelectedIndex = actLine - 1
         End If
 
@@ -288,16 +288,16 @@ Public Class Form1
                 Select Case inputBox.DialogResult
                     Case System.Windows.Forms.DialogResult.OK
                         ' Write back input data into global paramater list
-                        cncapi.SetVariable(logMessage.Par1Number, Double.Parse(inputBox.IntDialogParVal1.Text))
-                        ' Double.Parse uses the current culture and throws FormatException on text
-                        ' that is not a number. In that case the remaining variables are not
-                        ' written and RunOrResumeJob is not reached.
-                        cncapi.SetVariable(logMessage.Par2Number, Double.Parse(inputBox.IntDialogParVal2.Text))
-                        cncapi.SetVariable(logMessage.Par3Number, Double.Parse(inputBox.IntDialogParVal3.Text))
-                        cncapi.SetVariable(logMessage.Par4Number, Double.Parse(inputBox.IntDialogParVal4.Text))
-                        cncapi.SetVariable(logMessage.Par5Number, Double.Parse(inputBox.IntDialogParVal5.Text))
-                        cncapi.SetVariable(logMessage.Par6Number, Double.Parse(inputBox.IntDialogParVal6.Text))
-                        cncapi.SetVariable(logMessage.Par7Number, Double.Parse(inputBox.IntDialogParVal7.Text))
+                        ' Double.TryParse uses the current culture. A value that is not a number is
+                        ' not written, so its variable keeps its value, and the job still goes on.
+                        Dim parVal As Double
+                        If Double.TryParse(inputBox.IntDialogParVal1.Text, parVal) Then cncapi.SetVariable(logMessage.Par1Number, parVal)
+                        If Double.TryParse(inputBox.IntDialogParVal2.Text, parVal) Then cncapi.SetVariable(logMessage.Par2Number, parVal)
+                        If Double.TryParse(inputBox.IntDialogParVal3.Text, parVal) Then cncapi.SetVariable(logMessage.Par3Number, parVal)
+                        If Double.TryParse(inputBox.IntDialogParVal4.Text, parVal) Then cncapi.SetVariable(logMessage.Par4Number, parVal)
+                        If Double.TryParse(inputBox.IntDialogParVal5.Text, parVal) Then cncapi.SetVariable(logMessage.Par5Number, parVal)
+                        If Double.TryParse(inputBox.IntDialogParVal6.Text, parVal) Then cncapi.SetVariable(logMessage.Par6Number, parVal)
+                        If Double.TryParse(inputBox.IntDialogParVal7.Text, parVal) Then cncapi.SetVariable(logMessage.Par7Number, parVal)
                         ' Contiue machining
                         cncapi.RunOrResumeJob()
                     ' On Cancel no values are written back and RunOrResumeJob is not called.
@@ -305,6 +305,7 @@ Public Class Form1
                     Case Else
                         ' Nothing to do
                 End Select
+                inputBox.Dispose()
             Else
                 ' Add log message to ListBox_msgs
                 ListBox_msgs.Items.Add(logMessage.Text)

@@ -38,7 +38,7 @@ Public Class PanelTests
     Public Sub LoadListsJobLinesAndBadWordFailsLoad()
         form = Start()
         Assert.Equal("", LoadJob(form, "G0 X1 (start)", "M30"))
-        Assert.Equal({"G0 X1 (start)", "M30", ""}, form.ListBox_program.Items.Cast(Of String)())
+        Assert.Equal({"G0 X1 (start)", "M30"}, form.ListBox_program.Items.Cast(Of String)())
 
         Assert.Equal("Load job failed", LoadJob(form, "G0 X1", "G1 Q7"))
         Assert.Empty(form.ListBox_program.Items)
@@ -135,9 +135,10 @@ Public Class PanelTests
     ' Interpreter dialog and tool data
 
     <Theory>
-    <InlineData(True)>
-    <InlineData(False)>
-    Public Sub InterpreterDialogSetsVariablesOnOkOnly(ByVal ok As Boolean)
+    <InlineData(True, "20", "X   20.000")>
+    <InlineData(False, "20", "X    0.000")>
+    <InlineData(True, "2O", "X    0.000")>
+    Public Sub InterpreterDialogSetsVariablesOnOkOnly(ByVal ok As Boolean, ByVal width As String, ByVal x As String)
         form = Start()
         LoadJob(form, "dialog ""Set size"" ""width"" 1000 ""height"" 1001", "G0 X#1000 Y#1001")
         Dim shown As New List(Of String)
@@ -149,7 +150,7 @@ Public Class PanelTests
                    Dim box As IntDialog = CType(dialog, IntDialog)
                    shown.Add(box.Text)
                    shown.AddRange(box.Controls.OfType(Of Control)().Where(Function(c) c.Visible And c.Name.StartsWith("IntDialogPar")).Select(Function(c) c.Name & "=" & c.Text))
-                   box.IntDialogParVal1.Text = "20"
+                   box.IntDialogParVal1.Text = width
                    box.IntDialogParVal2.Text = "30"
                    If ok Then box.OK_Button.PerformClick() Else box.Cancel_Button.PerformClick()
                End Sub)
@@ -158,7 +159,7 @@ Public Class PanelTests
         Assert.Contains("IntDialogParName2=height", shown)
         Assert.Contains("IntDialogParNumber1=1000", shown)
         Assert.Contains("IntDialogParVal1=0", shown)
-        Assert.Equal(If(ok, "X   20.000", "X    0.000"), form.TextBox_workPosX.Text)
+        Assert.Equal(x, form.TextBox_workPosX.Text)
         Assert.Equal(If(ok, "Y   30.000", "Y    0.000"), form.TextBox_workPosY.Text)
         Assert.Equal(If(ok, 30, 0), Api(form).GetVariable(1001))
     End Sub

@@ -178,8 +178,7 @@ Public Class Form1
         Dim CncPosition As CncPosition = cncapi.GetProgramPos()
         bMsg = False
 
-        ' The value is padded to 8 characters with three decimals, so -12.5 is shown as "X
-        ' -12.500".
+        ' The value has three decimals and is padded to 8 characters, so -12.5 is shown as "X  -12.500".
         TextBox_workPosX.Text = String.Format("X {0,8:0.000}", CncPosition.x)
         TextBox_workPosY.Text = String.Format("Y {0,8:0.000}", CncPosition.y)
         TextBox_workPosZ.Text = String.Format("Z {0,8:0.000}", CncPosition.z)
